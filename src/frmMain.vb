@@ -156,7 +156,7 @@ Public Class frmMain
         ' A month is counted as 30 days (2,592,000 seconds). For example, 90061 seconds gives "1
         ' day, 1 hour, 1 minute, 1 second".
         MMo = CInt(Math.Truncate(i / (30 * 86400)))
-        If MMo > 0 Then Ans = CStr(MMo) & " month" & S(MMo, True) : i -= (MMo * (30 * 86400))
+        If MMo > 0 Then Ans = CStr(MMo) & " month" & S(MMo) : i -= (MMo * (30 * 86400))
 
         DDy = CInt(Math.Truncate(i / 86400))
         If DDy > 0 Then If Ans <> "" Then Ans &= ", "
