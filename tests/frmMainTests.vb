@@ -23,7 +23,7 @@ Public Class frmMainTests
         onDragDrop.Invoke(form, New Object() {New DragEventArgs(data, 0, 0, 0, DragDropEffects.All, DragDropEffects.All)})
     End Sub
 
-    Private Shared Function Format(ByVal form As frmMain, ByVal rule As String, ByVal value As Long) As String
+    Private Shared Function Formatted(ByVal form As frmMain, ByVal rule As String, ByVal value As Long) As String
         Return CStr(GetType(frmMain).GetMethod(rule, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, New Object() {value}))
     End Function
 
@@ -35,14 +35,18 @@ Public Class frmMainTests
         Return total
     End Function
 
+    Private Shared Sub AssertNoTotals(ByVal form As frmMain)
+        Assert.Equal("", form.lblStatus.Text)
+        Assert.Equal("-", form.lblFiles.Text)
+        Assert.Equal("-", form.lblSize.Text)
+        Assert.Equal("-", form.lblDuration.Text)
+    End Sub
+
     <Fact>
     Public Sub StartShowsTitleAndEmptyTotals()
         Using form As frmMain = Shown()
             Assert.Equal("MP3Duration 1.0.0", form.Text)
-            Assert.Equal("", form.lblStatus.Text)
-            Assert.Equal("-", form.lblFiles.Text)
-            Assert.Equal("-", form.lblSize.Text)
-            Assert.Equal("-", form.lblDuration.Text)
+            AssertNoTotals(form)
         End Using
     End Sub
 
@@ -54,13 +58,13 @@ Public Class frmMainTests
 
             Drop(form, Music)
             Assert.Equal("3", form.lblFiles.Text)
-            Assert.Equal(Format(form, "FormatBytes", SizeOf(a, broken, b)), form.lblSize.Text)
+            Assert.Equal(Formatted(form, "FormatBytes", SizeOf(a, broken, b)), form.lblSize.Text)
             Assert.Equal("3 seconds", form.lblDuration.Text)
             Assert.StartsWith("Tone B  (", form.lblStatus.Text)
 
             Drop(form, Album)
             Assert.Equal("4", form.lblFiles.Text)
-            Assert.Equal(Format(form, "FormatBytes", SizeOf(a, broken, b, b)), form.lblSize.Text)
+            Assert.Equal(Formatted(form, "FormatBytes", SizeOf(a, broken, b, b)), form.lblSize.Text)
             Assert.Equal("4 seconds", form.lblDuration.Text)
 
             Drop(form, Path.Combine(Music, "notes.txt"))
@@ -74,9 +78,7 @@ Public Class frmMainTests
         Using form As frmMain = Shown()
             Drop(form, Music)
             form.cmdReset.PerformClick()
-            Assert.Equal("-", form.lblFiles.Text)
-            Assert.Equal("-", form.lblSize.Text)
-            Assert.Equal("-", form.lblDuration.Text)
+            AssertNoTotals(form)
 
             Drop(form, Album)
             Assert.Equal("1", form.lblFiles.Text)
@@ -88,14 +90,14 @@ Public Class frmMainTests
     Public Sub FormatRules()
         Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
         Using form As New frmMain
-            Assert.Equal("", Format(form, "FormatTime", 0))
-            Assert.Equal("1 day, 1 hour, 1 minute, 1 second", Format(form, "FormatTime", 90061))
-            Assert.Equal("2 months, 2 days, 2 hours, 2 minutes, 2 seconds", Format(form, "FormatTime", 2 * 2592000 + 2 * 86400 + 2 * 3600 + 2 * 60 + 2))
-            Assert.Equal("1 month, 1 minute", Format(form, "FormatTime", 2592000 + 60))
+            Assert.Equal("", Formatted(form, "FormatTime", 0))
+            Assert.Equal("1 day, 1 hour, 1 minute, 1 second", Formatted(form, "FormatTime", 90061))
+            Assert.Equal("2 months, 2 days, 2 hours, 2 minutes, 2 seconds", Formatted(form, "FormatTime", 2 * 2592000 + 2 * 86400 + 2 * 3600 + 2 * 60 + 2))
+            Assert.Equal("1 month, 1 minute", Formatted(form, "FormatTime", 2592000 + 60))
 
-            Assert.Equal("500 KB", Format(form, "FormatBytes", 500 * 1024))
-            Assert.Equal("5 MB", Format(form, "FormatBytes", 5 * 1024 * 1024))
-            Assert.Equal("1.5 GB", Format(form, "FormatBytes", 3L * 512 * 1024 * 1024))
+            Assert.Equal("500 KB", Formatted(form, "FormatBytes", 500 * 1024))
+            Assert.Equal("5 MB", Formatted(form, "FormatBytes", 5 * 1024 * 1024))
+            Assert.Equal("1.5 GB", Formatted(form, "FormatBytes", 3L * 512 * 1024 * 1024))
         End Using
     End Sub
 
