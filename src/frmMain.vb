@@ -49,7 +49,7 @@ Public Class frmMain
         cmdAddFolder.Enabled = False
         cmdReset.Enabled = False
 
-        For Each i As IO.FileInfo In Info.GetFiles("*", IO.SearchOption.AllDirectories)
+        For Each i As IO.FileInfo In ReadableFiles(Info)
 
             Ext = i.FullName.Substring(i.FullName.Length - 4).ToLower
 
@@ -73,6 +73,24 @@ Public Class frmMain
         cmdReset.Enabled = True
 
     End Sub
+
+    Private Function ReadableFiles(ByVal Info As IO.DirectoryInfo) As List(Of IO.FileInfo)
+
+        ' Lists the files of the folder and all its subfolders. A subfolder the user may not read
+        ' is left out, so it does not stop the rest, as on a drive root.
+        Dim Files As New List(Of IO.FileInfo)
+
+        Try
+            Files.AddRange(Info.GetFiles())
+            For Each d As IO.DirectoryInfo In Info.GetDirectories()
+                Files.AddRange(ReadableFiles(d))
+            Next
+        Catch ex As UnauthorizedAccessException
+        End Try
+
+        Return Files
+
+    End Function
 
     Private Sub CalculateDuration()
 

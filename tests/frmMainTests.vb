@@ -70,6 +70,23 @@ Public Class frmMainTests
             Drop(form, Path.Combine(Music, "notes.txt"))
             Assert.Equal("4", form.lblFiles.Text)
             Assert.Equal("4 seconds", form.lblDuration.Text)
+
+            ' A subfolder that may not be read is left out, and the rest of the folder still counts.
+            Dim root As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+            Dim locked As String = Path.Combine(root, "Locked")
+            Directory.CreateDirectory(locked)
+            File.Copy(a, Path.Combine(root, "a.mp3"))
+            File.Copy(a, Path.Combine(locked, "a.mp3"))
+            Process.Start("chmod", "0 " & locked).WaitForExit()
+            Try
+                Drop(form, root)
+                Assert.Equal("5", form.lblFiles.Text)
+                Assert.Equal("6 seconds", form.lblDuration.Text)
+                Assert.True(form.cmdAddFolder.Enabled And form.cmdReset.Enabled)
+            Finally
+                Process.Start("chmod", "700 " & locked).WaitForExit()
+                Directory.Delete(root, True)
+            End Try
         End Using
     End Sub
 
