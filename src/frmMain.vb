@@ -7,7 +7,7 @@ Public Class frmMain
     Private plyr As New WindowsMediaPlayer
     Private plyList As IWMPPlaylist = plyr.newPlaylist("plyList", "")
 
-    Private FileSize, TotalTime As Long
+    Private FileSize As Long, TotalTime As Double
 
     Private Sub frmMain_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles MyBase.DragDrop
 
@@ -116,9 +116,9 @@ Public Class frmMain
 
             lblStatus.Text = plyList.Item(i).name & "  (" & ffile & ")"
 
-            ' Each step rounds the fractional seconds into the Long total.
-            TotalTime = CLng(TotalTime + plyList.Item(i).duration)
-            lblDuration.Text = FormatTime(TotalTime)
+            ' The fractional seconds are kept in the total and rounded only for display.
+            TotalTime += plyList.Item(i).duration
+            lblDuration.Text = FormatTime(CLng(TotalTime))
 
             Application.DoEvents()
 
