@@ -96,6 +96,10 @@ Public Class frmMain
 
         If plyList.count = 0 Then Exit Sub
 
+        ' Busy until the sum is done: through DoEvents below, a folder added meanwhile would sum these
+        ' items again and empty the list under this loop, and Reset would clear a half-done total.
+        cmdAddFolder.Enabled = False : cmdReset.Enabled = False : AllowDrop = False
+
         ' Value runs from 0 to count - 1, so the bar is full on the last item.
         ProgressBar.Maximum = plyList.count - 1
 
@@ -127,6 +131,7 @@ Public Class frmMain
         ' Emptied after summing, so the next folder is not counted twice. The running totals stay
         ' in TotalTime and FileSize until Reset.
         plyList.clear()
+        cmdAddFolder.Enabled = True : cmdReset.Enabled = True : AllowDrop = True
 
     End Sub
 

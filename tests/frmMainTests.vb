@@ -100,6 +100,12 @@ Public Class frmMainTests
             Drop(form, Album)
             Assert.Equal("1", form.lblFiles.Text)
             Assert.Equal("1 second", form.lblDuration.Text)
+
+            ' Reset Totals clicked while a folder is being summed does nothing.
+            AddHandler form.lblStatus.TextChanged, Sub() form.cmdReset.PerformClick()
+            Drop(form, Music)
+            Assert.Equal("4", form.lblFiles.Text)
+            Assert.Equal("4 seconds", form.lblDuration.Text)
         End Using
     End Sub
 
