@@ -179,23 +179,23 @@ Public Class frmMain
         ' A month is counted as 30 days (2,592,000 seconds). For example, 90061 seconds gives "1
         ' day, 1 hour, 1 minute, 1 second".
         MMo = CInt(Math.Truncate(i / (30 * 86400)))
-        If MMo > 0 Then Ans = CStr(MMo) & " month" & S(MMo) : i -= (MMo * (30 * 86400))
+        If MMo > 0 Then Ans = MMo & " month" & S(MMo) : i -= (MMo * (30 * 86400))
 
         DDy = CInt(Math.Truncate(i / 86400))
         If DDy > 0 Then If Ans <> "" Then Ans &= ", "
-        If DDy > 0 Then Ans &= CStr(DDy) & " day" & S(DDy) : i -= (DDy * 86400)
+        If DDy > 0 Then Ans &= DDy & " day" & S(DDy) : i -= (DDy * 86400)
 
         HHr = CInt(Math.Truncate(i / 3600))
         If HHr > 0 Then If Ans <> "" Then Ans &= ", "
-        If HHr > 0 Then Ans &= CStr(HHr) & " hour" & S(HHr) : i -= (HHr * 3600)
+        If HHr > 0 Then Ans &= HHr & " hour" & S(HHr) : i -= (HHr * 3600)
 
         Min = CInt(Math.Truncate(i / 60))
         If Min > 0 Then If Ans <> "" Then Ans &= ", "
-        If Min > 0 Then Ans &= CStr(Min) & " minute" & S(Min) : i -= (Min * 60)
+        If Min > 0 Then Ans &= Min & " minute" & S(Min) : i -= (Min * 60)
 
         Sec = CInt(i)
         If Sec > 0 Then If Ans <> "" Then Ans &= ", "
-        If Sec > 0 Then Ans &= CStr(Sec) & " second" & S(Sec)
+        If Sec > 0 Then Ans &= Sec & " second" & S(Sec)
 
         ' Returns an empty string when the total is zero.
         Return Ans
