@@ -164,10 +164,9 @@ Public Class frmMain
 
     End Function
 
-    Private Function S(ByVal i As Integer, Optional ByVal ES As Boolean = False) As String
+    Private Function S(ByVal i As Integer) As String
         ' Plural suffix for every count except exactly 1.
         If i = 1 Then Return ""
-        If ES Then Return "es"
         Return "s"
     End Function
 
